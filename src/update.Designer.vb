@@ -8,6 +8,8 @@ Partial Class update
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            'Mono's NotifyIcon never joins components, and its finalizer fails once the display is closed
+            NotifyIcon1.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
@@ -336,6 +338,7 @@ Partial Class update
         'NotifyIcon1
         '
         Me.NotifyIcon1.ContextMenu = Me.ContextMenu1
+        Me.NotifyIcon1.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
         Me.NotifyIcon1.Text = "在线升级"
         Me.NotifyIcon1.Visible = True
         '

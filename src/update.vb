@@ -18,8 +18,8 @@ Public Class update
     Private zipsize As Long
     Private fso As Scripting.FileSystemObject = New Scripting.FileSystemObjectClass
     Private fl As Scripting.File
-    Private ready As String = Application.StartupPath & "\images\read.png"
-    Private down As String = Application.StartupPath & "\images\down.png"
+    Private ready As String = Path.Combine(Application.StartupPath, "images", "read.png")
+    Private down As String = Path.Combine(Application.StartupPath, "images", "down.png")
     Private inipath As String = Application.StartupPath & "\update.ini"
     Private tempfolder As String = Application.StartupPath & "\temp_download"
     Private address As String
@@ -28,17 +28,11 @@ Public Class update
     Private alldownloadbyte As Long = 0
     Private runthread As Threading.Thread
 
-    Private Declare Function GetSystemMenu Lib "User32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
-    Private Declare Function RemoveMenu Lib "User32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
-    Private Declare Function DrawMenuBar Lib "User32" (ByVal hwnd As Integer) As Integer
-    Private Declare Function GetMenuItemCount Lib "User32" (ByVal hMenu As Integer) As Integer
     Private Const MF_BYPOSITION As Integer = &H400
     Private Const MF_DISABLED As Integer = &H2
 
     Private ProgrameNmae As String
 
-    Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal AppName As String, ByVal KeyName As String, ByVal keydefault As String, ByVal FileName As String) As Integer
 
 
     Private Function GetKeyVal(ByVal FileName As String, ByVal Section As String, ByVal Key As String)

@@ -1,0 +1,66 @@
+Public Class FormTests
+
+    Private inipath As String = Path.Combine(Application.StartupPath, "update.ini")
+
+    ' Writes update.ini beside the program, then opens the window as the program does.
+    Private Function OpenForm(ByVal cfg As String) As update
+        File.WriteAllText(inipath, "[serverpath]" & vbLf & "address=http://127.0.0.1:1/" & vbLf & "[updatecfg]" & vbLf & cfg & vbLf)
+        Dim frm As New update
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub ShowsProgramNameAndSavedOptions()
+        Dim frm As update = OpenForm("savetip=1" & vbLf & "clsfrm=0" & vbLf & "showmain=1" & vbLf & "programe=Sample")
+        Assert.Equal("在线升级 - Sample", frm.Text)
+        Assert.True(frm.CheckEdit1.Checked)
+        Assert.False(frm.CheckEdit2.Checked)
+        Assert.True(frm.CheckEdit3.Checked)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TickingABoxSavesIt()
+        Dim frm As update = OpenForm("savetip=0" & vbLf & "clsfrm=0" & vbLf & "showmain=0" & vbLf & "programe=Sample")
+        Dim boxes() As CheckBox = {frm.CheckEdit1, frm.CheckEdit2, frm.CheckEdit3}
+        Dim keys() As String = {"savetip", "clsfrm", "showmain"}
+        For i As Integer = 0 To 2
+            boxes(i).Checked = True
+            Assert.Contains(keys(i) & "=1", File.ReadAllLines(inipath))
+            boxes(i).Checked = False
+            Assert.Contains(keys(i) & "=0", File.ReadAllLines(inipath))
+        Next
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TrayExitFollowsCloseAndClosesTheWindow()
+        Dim frm As update = OpenForm("programe=Sample")
+        frm.btnclose.Enabled = False
+        Assert.False(frm.MenuItem3.Enabled)
+        frm.btnclose.Enabled = True
+        Assert.True(frm.MenuItem3.Enabled)
+        frm.MenuItem3.PerformClick()
+        Application.DoEvents()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub CloseButtonClosesTheWindow()
+        Dim frm As update = OpenForm("programe=Sample")
+        frm.btnclose.PerformClick()
+        Application.DoEvents()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub CdbnullEmptiesDBNullAndDoublesQuotes()
+        Dim frm As update = OpenForm("programe=Sample")
+        Assert.Equal("", frm.cdbnull(DBNull.Value))
+        Assert.Equal("it''s", frm.cdbnull("it's"))
+        frm.Close()
+    End Sub
+
+End Class
