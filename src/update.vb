@@ -93,11 +93,13 @@ Public Class update
         Dim i As Integer
         plist = System.Diagnostics.Process.GetProcesses()
         For i = 0 To plist.Length - 1
+            Try
+                If plist(i).ProcessName = progressname Then
+                    plist(i).Kill()
+                End If
+            Catch ex As Exception
 
-            If plist(i).ProcessName = progressname Then
-                plist(i).Kill()
-            End If
-
+            End Try
         Next
 
     End Sub
@@ -158,7 +160,7 @@ Public Class update
     End Function
 
     Private Function inbasefolder(ByVal basefolder As String, ByVal relpath As String) As String
-        Dim basefull As String = Path.GetFullPath(basefolder).TrimEnd("\"c) & "\"
+        Dim basefull As String = Path.GetFullPath(basefolder).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
         Dim full As String = Path.GetFullPath(basefolder & relpath)
         If Not full.StartsWith(basefull, StringComparison.OrdinalIgnoreCase) Then
             Throw New IOException("路径不在目标文件夹内: " & relpath)
@@ -519,6 +521,10 @@ Public Class update
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        System.Diagnostics.Process.Start("http://www.sample-home.example")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://www.sample-home.example")
+        Else
+            System.Diagnostics.Process.Start("http://www.sample-home.example")
+        End If
     End Sub
 End Class

@@ -1,10 +1,10 @@
 Public Class FormTests
 
-    Private inipath As String = Path.Combine(Application.StartupPath, "update.ini")
+    Private Shared inipath As String = Path.Combine(Application.StartupPath, "update.ini")
 
-    ' Writes update.ini beside the program, then opens the window as the program does.
-    Private Function OpenForm(ByVal cfg As String) As update
-        File.WriteAllText(inipath, "[serverpath]" & vbLf & "address=http://127.0.0.1:1/" & vbLf & "[updatecfg]" & vbLf & cfg & vbLf)
+    ' Writes update.ini beside the program, its server on 127.0.0.1:8766, then opens the window as the program does.
+    Friend Shared Function OpenForm(ByVal cfg As String) As update
+        File.WriteAllText(inipath, "[serverpath]" & vbLf & "address=http://127.0.0.1:8766/" & vbLf & "[updatecfg]" & vbLf & cfg & vbLf)
         Dim frm As New update
         frm.Show()
         Application.DoEvents()
