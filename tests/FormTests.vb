@@ -56,6 +56,27 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub HomePageLinkOpensTheAddress()
+        ' A stand-in xdg-open, first on PATH, writes down the address it is handed.
+        Dim bin As String = Path.Combine(Path.GetTempPath(), "liveupdate_bin")
+        Dim opened As String = Path.Combine(bin, "opened")
+        Directory.CreateDirectory(bin)
+        File.Delete(opened)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & opened & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim frm As update = OpenForm("programe=Sample")
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.LinkLabel1, {New LinkLabelLinkClickedEventArgs(frm.LinkLabel1.Links(0))})
+        Dim until As Date = Now.AddSeconds(10)
+        While Not File.Exists(opened) AndAlso Now < until
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal("http://www.sample-home.example", File.ReadAllText(opened).Trim)
+        Assert.False(frm.IsDisposed)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub CdbnullEmptiesDBNullAndDoublesQuotes()
         Dim frm As update = OpenForm("programe=Sample")
         Assert.Equal("", frm.cdbnull(DBNull.Value))
