@@ -189,7 +189,7 @@ Public Class update
 
     Private Sub connectsvr()
 
-        PictureBox1.Image = Image.FromFile(down)
+        Me.Invoke(New MethodInvoker(Sub() PictureBox1.Image = Image.FromFile(down)))
         Try
             If Not fso.FolderExists(tempfolder) Then
                 fso.CreateFolder(tempfolder)
@@ -197,8 +197,8 @@ Public Class update
 
             mywebclient.DownloadFile(address + "update.xml", tempfolder + "\update.xml")
         Catch ex As Exception
-            lbl.Text = "连接服务器失败..."
-            resetbtn()
+            Me.Invoke(New MethodInvoker(Sub() lbl.Text = "连接服务器失败..."))
+            Me.Invoke(New MethodInvoker(AddressOf resetbtn))
         End Try
 
     End Sub
@@ -214,7 +214,7 @@ Public Class update
             End Using
             If updatedataset.Tables(0).Rows.Count <= 0 Or updatedataset Is Nothing Then
                 lbl.Text = "检查可更新版本失败..."
-                reset()
+                resetbtn()
             End If
         Catch ex As Exception
             lbl.Text = "检查可更新版本失败..."
@@ -230,6 +230,7 @@ Public Class update
         alldownloadbyte = 0
 
         chkupdatemethod()
+        If Me.btnupdate.Enabled = True Then Exit Sub
 
         If updatedataset.Tables("file").Rows.Count = 0 Then
             deltmpfiles()
@@ -294,35 +295,35 @@ Public Class update
         connectsvr()
 
         If btnupdate.Enabled = True Then Exit Sub
-        getnewversion()
+        Me.Invoke(New MethodInvoker(AddressOf getnewversion))
 
         If Me.btnupdate.Enabled = True Then Exit Sub
-        chkupdate()
+        Me.Invoke(New MethodInvoker(AddressOf chkupdate))
         If Me.btnupdate.Enabled = True Then Exit Sub
 
         Dim mywebclient1 As New System.Net.WebClient
         Dim mybyte As Byte()
         Dim zipsize As Long
-        Dim myfilestream As System.IO.FileStream
+        Dim myfilestream As System.IO.FileStream = Nothing
         Dim num As Integer
         Dim byteread As Integer
-        Dim myhttpwebresponse As HttpWebResponse
+        Dim myhttpwebresponse As HttpWebResponse = Nothing
         Dim myhttpwebrequest As HttpWebRequest
-        Dim bt As IO.Stream
+        Dim bt As IO.Stream = Nothing
         Dim donow As Integer
 
-        PictureBox4.Image = Image.FromFile(down)
+        Me.Invoke(New MethodInvoker(Sub() PictureBox4.Image = Image.FromFile(down)))
 
-        Progressdownload.Value = 0
-        Progressdownload.Maximum = alldownloadbyte
+        Me.Invoke(New MethodInvoker(Sub() Progressdownload.Value = 0))
+        Me.Invoke(New MethodInvoker(Sub() Progressdownload.Maximum = alldownloadbyte))
 
         Try
 
             For num = 0 To updatedataset.Tables("file").Rows.Count - 1
-                GroupBox1.Text = "下载进度(" & (num + 1).ToString & "/" & updatedataset.Tables("file").Rows.Count & ")"
+                Me.Invoke(New MethodInvoker(Sub() GroupBox1.Text = "下载进度(" & (num + 1).ToString & "/" & updatedataset.Tables("file").Rows.Count & ")"))
                 Dim savepath As String = inbasefolder(tempfolder, "\" & updatedataset.Tables("file").Rows(num)("filename"))
                 inbasefolder(Application.StartupPath, updatedataset.Tables("file").Rows(num)("target"))
-                ProgressCdownload.Value = 0
+                Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Value = 0))
                 donow = 0
                 ReDim mybyte(CLng(updatedataset.Tables("file").Rows(num)("filelength")))
                 myhttpwebrequest = HttpWebRequest.Create(updatedataset.Tables("file").Rows(num)("downurl"))
@@ -332,54 +333,58 @@ Public Class update
 
                 zipsize = mybyte.Length
 
-                ProgressCdownload.Maximum = CInt(zipsize)
-                ProgressCdownload.Value = 0
+                Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Maximum = CInt(zipsize)))
+                Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Value = 0))
                 While updatedataset.Tables("file").Rows(num)("filelength") > 0
                     byteread = bt.Read(mybyte, donow, zipsize)
                     If byteread = 0 Then Exit While
                     donow = donow + byteread
                     zipsize = zipsize - byteread
-                    ProgressCdownload.Value = ProgressCdownload.Value + byteread
-                    Progressdownload.Value = Progressdownload.Value + byteread
+                    Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Value = ProgressCdownload.Value + byteread))
+                    Me.Invoke(New MethodInvoker(Sub() Progressdownload.Value = Progressdownload.Value + byteread))
                 End While
 
-                myfilestream = New IO.FileStream(savepath, IO.FileMode.OpenOrCreate)
+                myfilestream = New IO.FileStream(savepath, IO.FileMode.Create)
 
                 myfilestream.Write(mybyte, 0, donow)
 
                 myfilestream.Flush()
                 myfilestream.Close()
                 myhttpwebrequest.Abort()
+                myhttpwebresponse.Close()
                 bt.Close()
 
                 System.Threading.Thread.Sleep(2000)
 
             Next
-            Progressdownload.Value = alldownloadbyte
+            Me.Invoke(New MethodInvoker(Sub() Progressdownload.Value = alldownloadbyte))
         Catch ex As Exception
-            lbl.Text = "下载更新文件失败..."
-            resetbtn()
+            If myfilestream IsNot Nothing Then myfilestream.Close()
+            If bt IsNot Nothing Then bt.Close()
+            If myhttpwebresponse IsNot Nothing Then myhttpwebresponse.Close()
+            Me.Invoke(New MethodInvoker(Sub() lbl.Text = "下载更新文件失败..."))
+            Me.Invoke(New MethodInvoker(AddressOf resetbtn))
             Exit Sub
         End Try
 
         closeexe()
         System.Threading.Thread.Sleep(3000)
-        updatefile()
+        Me.Invoke(New MethodInvoker(AddressOf updatefile))
 
-        deltmpfiles()
+        Me.Invoke(New MethodInvoker(AddressOf deltmpfiles))
         If Me.btnupdate.Enabled = True Then Exit Sub
 
         If CheckEdit3.Checked Then
-            startexe()
+            Me.Invoke(New MethodInvoker(AddressOf startexe))
         Else
-            btnclose.Enabled = True
+            Me.Invoke(New MethodInvoker(Sub() btnclose.Enabled = True))
         End If
 
-        Me.Focus()
+        Me.Invoke(New MethodInvoker(Sub() Me.Focus()))
         If CheckEdit2.Checked Then
-            lbl.Text = "升级程序将在5秒内自动关闭..."
+            Me.Invoke(New MethodInvoker(Sub() lbl.Text = "升级程序将在5秒内自动关闭..."))
             System.Threading.Thread.Sleep(5000)
-            Me.Close()
+            Me.Invoke(New MethodInvoker(Sub() Me.Close()))
         End If
     End Sub
 
@@ -387,7 +392,7 @@ Public Class update
 
         If CheckEdit1.Checked Then
             If (MessageBox.Show("升级程序正要关闭主程序，请确认已经保存了当前数据，按取消将会在一分钟后提示您进行升级。", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK) Then
-                PictureBox5.Image = Image.FromFile(down)
+                Me.Invoke(New MethodInvoker(Sub() PictureBox5.Image = Image.FromFile(down)))
                 Me.killprogress(ProgrameNmae)
                 Me.killprogress("updateUI")
             Else
@@ -395,7 +400,7 @@ Public Class update
                 closeexe()
             End If
         Else
-            PictureBox5.Image = Image.FromFile(down)
+            Me.Invoke(New MethodInvoker(Sub() PictureBox5.Image = Image.FromFile(down)))
             Me.killprogress(ProgrameNmae)
             Me.killprogress("updateUI")
         End If

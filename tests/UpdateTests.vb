@@ -8,6 +8,7 @@ Public Class UpdateTests
 
     Public Sub New()
         Directory.CreateDirectory(served)
+        Control.CheckForIllegalCrossThreadCalls = True
     End Sub
 
     ' Serves the folder `served` on 127.0.0.1:8766 as the update server does; 404 for what it lacks.
@@ -38,6 +39,7 @@ Public Class UpdateTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If listener IsNot Nothing Then listener.Close()
+        Control.CheckForIllegalCrossThreadCalls = False
     End Sub
 
     ' Puts update.xml with these <file> entries on the server.
@@ -87,6 +89,8 @@ Public Class UpdateTests
         Publish(Entry("tool.exe", "tool.exe", "\tool.exe", "9.9.9.9", "2000-01-01", "new tool"),
                 Entry("old.txt", "old.txt", "\old.txt", "", "2100-01-01", "new text"),
                 Entry("missing.txt", "missing.txt", "\missing.txt", "", "2000-01-01", "new file"))
+        Directory.CreateDirectory(tempfolder)
+        File.WriteAllText(Path.Combine(tempfolder, "old.txt"), "longer text of a failed run")
         File.Copy("/bin/sleep", Path.Combine(basefolder, "lumain"), True)
         Dim main As Process = Process.Start(Path.Combine(basefolder, "lumain"), "60")
         Serve()
@@ -132,6 +136,12 @@ Public Class UpdateTests
         File.Delete(Path.Combine(served, "gone.txt"))
         ClickUpdate(frm)
         Assert.Equal("下载更新文件失败...", frm.lbl.Text)
+        Assert.True(frm.btnupdate.Enabled)
+        frm.Close()
+        frm = FormTests.OpenForm("programe=lunone")
+        Publish("<info><version>1</version></info>")
+        ClickUpdate(frm)
+        Assert.Equal("升级失败,无法分析更新版本...", frm.lbl.Text)
         Assert.True(frm.btnupdate.Enabled)
         frm.Close()
     End Sub
