@@ -340,8 +340,10 @@ Public Class update
                     If byteread = 0 Then Exit While
                     donow = donow + byteread
                     zipsize = zipsize - byteread
-                    Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Value = ProgressCdownload.Value + byteread))
-                    Me.Invoke(New MethodInvoker(Sub() Progressdownload.Value = Progressdownload.Value + byteread))
+                    Me.Invoke(New MethodInvoker(Sub()
+                                                    ProgressCdownload.Value = ProgressCdownload.Value + byteread
+                                                    Progressdownload.Value = Progressdownload.Value + byteread
+                                                End Sub))
                 End While
 
                 myfilestream = New IO.FileStream(savepath, IO.FileMode.Create)
