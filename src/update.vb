@@ -31,7 +31,7 @@ Public Class update
     Private Const MF_BYPOSITION As Integer = &H400
     Private Const MF_DISABLED As Integer = &H2
 
-    Private ProgrameNmae As String
+    Private ProgramName As String
 
 
 
@@ -123,8 +123,8 @@ Public Class update
             If GetKeyVal(inipath, "updatecfg", "showmain") = "1" Then
                 CheckEdit3.Checked = True
             End If
-            ProgrameNmae = GetKeyVal(inipath, "updatecfg", "programe")
-            Me.Text = Me.Text & " - " & ProgrameNmae
+            ProgramName = GetKeyVal(inipath, "updatecfg", "programe")
+            Me.Text = Me.Text & " - " & ProgramName
         Catch ex As Exception
             Me.Dispose()
         End Try
@@ -147,7 +147,7 @@ Public Class update
         btnclose.Enabled = True
     End Sub
 
-    Private Sub chkexsitfolder(ByVal foldername As String)
+    Private Sub chkexistfolder(ByVal foldername As String)
 
         If Not fso.FolderExists(foldername) Then
             fso.CreateFolder(foldername)
@@ -155,7 +155,7 @@ Public Class update
 
     End Sub
 
-    Private Function chkexsitfile(ByVal filename As String) As Boolean
+    Private Function chkexistfile(ByVal filename As String) As Boolean
         Return fso.FileExists(filename)
     End Function
 
@@ -247,7 +247,7 @@ Public Class update
         Try
             For i = 0 To updatedataset.Tables(0).Rows.Count - 1
 
-                If chkexsitfile(Application.StartupPath & updatedataset.Tables("file").Rows(i)("target")) Then
+                If chkexistfile(Application.StartupPath & updatedataset.Tables("file").Rows(i)("target")) Then
 
                     If cdbnull(updatedataset.Tables("file").Rows(i)("version")) <> "" Then
 
@@ -395,7 +395,7 @@ Public Class update
         If CheckEdit1.Checked Then
             If (MessageBox.Show("升级程序正要关闭主程序，请确认已经保存了当前数据，按取消将会在一分钟后提示您进行升级。", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK) Then
                 Me.Invoke(New MethodInvoker(Sub() PictureBox5.Image = Image.FromFile(down)))
-                Me.killprogress(ProgrameNmae)
+                Me.killprogress(ProgramName)
                 Me.killprogress("updateUI")
             Else
                 System.Threading.Thread.Sleep(60000)
@@ -403,7 +403,7 @@ Public Class update
             End If
         Else
             Me.Invoke(New MethodInvoker(Sub() PictureBox5.Image = Image.FromFile(down)))
-            Me.killprogress(ProgrameNmae)
+            Me.killprogress(ProgramName)
             Me.killprogress("updateUI")
         End If
 
@@ -444,7 +444,7 @@ Public Class update
         PictureBox8.Image = Image.FromFile(down)
         Try
 
-            System.Diagnostics.Process.Start(Application.StartupPath & "\" & ProgrameNmae & ".exe")
+            System.Diagnostics.Process.Start(Application.StartupPath & "\" & ProgramName & ".exe")
 
         Catch ex As Exception
             lbl.Text = "更新成功,但未能启动应用程序,请手动启动..."
