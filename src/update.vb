@@ -87,14 +87,14 @@ Public Class update
         End If
     End Function
 
-    Public Sub killprogress(ByVal progressname As String)
+    Public Sub killprocess(ByVal processname As String)
         Dim plist As System.Diagnostics.Process()
 
         Dim i As Integer
         plist = System.Diagnostics.Process.GetProcesses()
         For i = 0 To plist.Length - 1
             Try
-                If plist(i).ProcessName = progressname Then
+                If plist(i).ProcessName = processname Then
                     plist(i).Kill()
                 End If
             Catch ex As Exception
@@ -395,16 +395,16 @@ Public Class update
         If CheckEdit1.Checked Then
             If (MessageBox.Show("升级程序正要关闭主程序，请确认已经保存了当前数据，按取消将会在一分钟后提示您进行升级。", "系统提示", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK) Then
                 Me.Invoke(New MethodInvoker(Sub() PictureBox5.Image = Image.FromFile(down)))
-                Me.killprogress(ProgramName)
-                Me.killprogress("updateUI")
+                Me.killprocess(ProgramName)
+                Me.killprocess("updateUI")
             Else
                 System.Threading.Thread.Sleep(60000)
                 closeexe()
             End If
         Else
             Me.Invoke(New MethodInvoker(Sub() PictureBox5.Image = Image.FromFile(down)))
-            Me.killprogress(ProgramName)
-            Me.killprogress("updateUI")
+            Me.killprocess(ProgramName)
+            Me.killprocess("updateUI")
         End If
 
     End Sub
