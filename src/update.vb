@@ -43,8 +43,7 @@ Public Class update
             Return ""
         End If
         retVal = New String(Chr(0), 1024)
-        Dim defstr = ""
-        worked = GetPrivateProfileString(Section, Key, defstr, retVal, Len(retVal), FileName)
+        worked = GetPrivateProfileString(Section, Key, "", retVal, Len(retVal), FileName)
         If worked = 0 Then
             GetKeyVal = ""
         Else
