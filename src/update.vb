@@ -196,8 +196,10 @@ Public Class update
 
             mywebclient.DownloadFile(address + "update.xml", tempfolder + "\update.xml")
         Catch ex As Exception
-            Me.Invoke(New MethodInvoker(Sub() lbl.Text = "连接服务器失败..."))
-            Me.Invoke(New MethodInvoker(AddressOf resetbtn))
+            Me.Invoke(New MethodInvoker(Sub()
+                                            lbl.Text = "连接服务器失败..."
+                                            resetbtn()
+                                        End Sub))
         End Try
 
     End Sub
@@ -311,10 +313,11 @@ Public Class update
         Dim bt As IO.Stream = Nothing
         Dim donow As Integer
 
-        Me.Invoke(New MethodInvoker(Sub() PictureBox4.Image = Image.FromFile(down)))
-
-        Me.Invoke(New MethodInvoker(Sub() Progressdownload.Value = 0))
-        Me.Invoke(New MethodInvoker(Sub() Progressdownload.Maximum = alldownloadbyte))
+        Me.Invoke(New MethodInvoker(Sub()
+                                        PictureBox4.Image = Image.FromFile(down)
+                                        Progressdownload.Value = 0
+                                        Progressdownload.Maximum = alldownloadbyte
+                                    End Sub))
 
         Try
 
@@ -332,8 +335,10 @@ Public Class update
 
                 zipsize = mybyte.Length
 
-                Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Maximum = CInt(zipsize)))
-                Me.Invoke(New MethodInvoker(Sub() ProgressCdownload.Value = 0))
+                Me.Invoke(New MethodInvoker(Sub()
+                                                ProgressCdownload.Maximum = CInt(zipsize)
+                                                ProgressCdownload.Value = 0
+                                            End Sub))
                 While updatedataset.Tables("file").Rows(num)("filelength") > 0
                     byteread = bt.Read(mybyte, donow, zipsize)
                     If byteread = 0 Then Exit While
@@ -363,8 +368,10 @@ Public Class update
             If myfilestream IsNot Nothing Then myfilestream.Close()
             If bt IsNot Nothing Then bt.Close()
             If myhttpwebresponse IsNot Nothing Then myhttpwebresponse.Close()
-            Me.Invoke(New MethodInvoker(Sub() lbl.Text = "下载更新文件失败..."))
-            Me.Invoke(New MethodInvoker(AddressOf resetbtn))
+            Me.Invoke(New MethodInvoker(Sub()
+                                            lbl.Text = "下载更新文件失败..."
+                                            resetbtn()
+                                        End Sub))
             Exit Sub
         End Try
 
